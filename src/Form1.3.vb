@@ -49,7 +49,7 @@ Partial Public Class Form1
     End Function
 
 
-    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         shouldbeontop = 1
     End Sub
 

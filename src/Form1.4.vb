@@ -27,7 +27,6 @@ Partial Public Class Form1
             Dim IF2 As OpenNETCF.Drawing.Imaging.ImagingFactory = New OpenNETCF.Drawing.Imaging.ImagingFactoryClass
             Dim bb As New Bitmap(240, 33)
             Dim GG3 As Graphics = Graphics.FromImage(bb)
-            Dim GG3Thdc As IntPtr = GG3.GetHdc()
 
             Dim dtype As Integer
             Dim datestring As StringFormat = New StringFormat
@@ -37,18 +36,20 @@ Partial Public Class Form1
             datestring.LineAlignment = StringAlignment.Near
             ' The source rectangle is one pixel wide, so only the first column of TopBarBack.png
             ' is stretched across all 240 pixels.
-            GG3.DrawImage(New Bitmap(MyDirectory + "\Icons\TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
+            GG3.DrawImage(New Bitmap(MyDirectory + "/Icons/TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
 
             Dim the As OpenNETCF.Drawing.Imaging.IImage
             IF2.CreateImageFromFile(MyDirectory + "\Icons\soundon.png", the)
             ' RECT takes left, top, right, bottom, so each ringer icon occupies a 30x30 cell. The
             ' three cells start at x 36, 105 and 173.
+            Dim GG3Thdc As IntPtr = GG3.GetHdc()
             the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(36, 2, 66, 32), Nothing)
 
             IF2.CreateImageFromFile(MyDirectory + "\Icons\vibrate.png", the)
             the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(105, 2, 135, 32), Nothing)
             IF2.CreateImageFromFile(MyDirectory + "\Icons\soundoff.png", the)
             the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(173, 2, 203, 32), Nothing)
+            GG3.ReleaseHdc(GG3Thdc)
 
             TopBar.Image = bb
             GG3.Dispose()
@@ -63,7 +64,7 @@ Partial Public Class Form1
             dtype = xmlconfig.DocumentElement.Item("Date").GetAttribute("type")
             datestring.Alignment = StringAlignment.Far
             datestring.LineAlignment = StringAlignment.Near
-            GG3.DrawImage(New Bitmap(MyDirectory + "\Icons\TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
+            GG3.DrawImage(New Bitmap(MyDirectory + "/Icons/TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
 
             ' A Date "type" of 1 draws the short date, 2 draws the long date, and any other number
             ' draws no date.
@@ -428,22 +429,23 @@ Partial Public Class Form1
         Dim IF2 As OpenNETCF.Drawing.Imaging.ImagingFactory = New OpenNETCF.Drawing.Imaging.ImagingFactoryClass
         Dim bmptemp As New Bitmap(ProgHeight, ProgWidth)
         Dim G3 As Graphics = Graphics.FromImage(bmptemp)
-        Dim G3Thdc As IntPtr = G3.GetHdc()
         Try
 
             ' Any area the button PNG leaves transparent stays magenta in the saved file.
             G3.Clear(Color.Magenta)
             Dim the As OpenNETCF.Drawing.Imaging.IImage
             IF2.CreateImageFromFile(MyDirectory + "\Icons\buttonblanksys.png", the)
+            Dim G3Thdc As IntPtr = G3.GetHdc()
             the.Draw(G3Thdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            G3.ReleaseHdc(G3Thdc)
             ' This centres the icon: with ProgWidth 48 and a 32-pixel icon, the offset is (48 -
             ' 32) / 2 = 8.
             G3.DrawIcon(thisIcon, (ProgWidth - thisIcon.Width) / 2, (ProgHeight - thisIcon.Height) / 2)
             ProgPic.Image = bmptemp
             'save to file with num.png in file
 
-            bmptemp.Save(MyDirectory + "\Icons\" + ProgSaveNumber.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
-            previewpath = MyDirectory + "\Icons\" + ProgSaveNumber.ToString + ".png"
+            bmptemp.Save(MyDirectory + "/Icons/" + ProgSaveNumber.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
+            previewpath = MyDirectory + "/Icons/" + ProgSaveNumber.ToString + ".png"
             G3.Dispose()
             ' This is reached only after the PNG was saved, so the flag is set only when the file
             ' exists. It changes the in-memory document only.
@@ -453,7 +455,6 @@ Partial Public Class Form1
         End Try
         ' All errors above are swallowed. If the save fails, ProgPic already shows the new image
         ' but previewpath and "syscreated" keep their old values.
-        G3.ReleaseHdc(G3Thdc)
         G3.Dispose()
         bmptemp = Nothing
     End Sub

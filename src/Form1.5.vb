@@ -20,9 +20,8 @@ Partial Public Class Form1
         'This combines 2 images and draws them to the picturebox
         Dim MyBitmap As New Bitmap(60, 45)
         Dim g As Graphics = Graphics.FromImage(MyBitmap)
-        ' The IImage layers draw through this device context. It stays held until after
-        ' PictureBox6.Image is set.
-        Dim hdc As IntPtr = g.GetHdc
+        ' The IImage layers draw through a device context taken just before them and released
+        ' right after them: while it is held the Graphics takes no other call.
 
         ' All five branches draw the same thing. If whichpanel is 0 or above 5, no background is
         ' drawn and the tab sits on an empty bitmap.
@@ -45,17 +44,18 @@ Partial Public Class Form1
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
 
         ' The frame covers the full 60x45 bitmap, over both bitmap layers.
+        Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         ' The icon box starts at (14, 6), with 46 and 38 as its other values. All five methods
         ' share this box, so change them together.
         MainHome.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        g.ReleaseHdc(hdc)
 
 
         'Draw Results
         PictureBox6.Image = MyBitmap
 
         'Dispose of things
-        g.ReleaseHdc(hdc)
         ' The device context must be released before the Graphics is disposed.
         g.Dispose()
         ' This only clears the local. The bitmap stays in use as PictureBox6.Image and must not be
@@ -74,7 +74,6 @@ Partial Public Class Form1
         'This combines 2 images and draws them to the picturebox
         Dim MyBitmap As New Bitmap(60, 45)
         Dim g As Graphics = Graphics.FromImage(MyBitmap)
-        Dim hdc As IntPtr = g.GetHdc
         If whichpanel = 1 Then
             g.DrawImage(HomeBack.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, PictureBox6.Top, PictureBox6.Width, PictureBox6.Height), GraphicsUnit.Pixel)
         ElseIf whichpanel = 2 Then
@@ -87,14 +86,15 @@ Partial Public Class Form1
             g.DrawImage(HomeBack.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, PictureBox6.Top, PictureBox6.Width, PictureBox6.Height), GraphicsUnit.Pixel)
         End If
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
+        Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         Favorites.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        g.ReleaseHdc(hdc)
 
         'Draw Results
         PictureBox6.Image = MyBitmap
 
         'Dispose of things
-        g.ReleaseHdc(hdc)
         g.Dispose()
         MyBitmap = Nothing
         GC.Collect()
@@ -107,7 +107,6 @@ Partial Public Class Form1
         'This combines 2 images and draws them to the picturebox
         Dim MyBitmap As New Bitmap(60, 45)
         Dim g As Graphics = Graphics.FromImage(MyBitmap)
-        Dim hdc As IntPtr = g.GetHdc
         If whichpanel = 1 Then
             g.DrawImage(HomeBack.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, PictureBox6.Top, PictureBox6.Width, PictureBox6.Height), GraphicsUnit.Pixel)
         ElseIf whichpanel = 2 Then
@@ -121,13 +120,14 @@ Partial Public Class Form1
         End If
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
 
+        Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         Peeps.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        g.ReleaseHdc(hdc)
 
         'Draw Results
         PictureBox6.Image = MyBitmap
         'Dispose of things
-        g.ReleaseHdc(hdc)
         g.Dispose()
         GC.Collect()
         MyBitmap = Nothing
@@ -140,7 +140,6 @@ Partial Public Class Form1
         'This combines 2 images and draws them to the picturebox
         Dim MyBitmap As New Bitmap(60, 45)
         Dim g As Graphics = Graphics.FromImage(MyBitmap)
-        Dim hdc As IntPtr = g.GetHdc
         If whichpanel = 1 Then
             g.DrawImage(HomeBack.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, PictureBox6.Top, PictureBox6.Width, PictureBox6.Height), GraphicsUnit.Pixel)
         ElseIf whichpanel = 2 Then
@@ -155,14 +154,15 @@ Partial Public Class Form1
 
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
 
+        Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         Weath.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        g.ReleaseHdc(hdc)
 
         'Draw Results
         PictureBox6.Image = MyBitmap
 
         'Dispose of things
-        g.ReleaseHdc(hdc)
         g.Dispose()
         GC.Collect()
 
@@ -176,7 +176,6 @@ Partial Public Class Form1
         'This combines 2 images and draws them to the picturebox
         Dim MyBitmap As New Bitmap(60, 45)
         Dim g As Graphics = Graphics.FromImage(MyBitmap)
-        Dim hdc As IntPtr = g.GetHdc
         If whichpanel = 1 Then
             g.DrawImage(HomeBack.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, PictureBox6.Top, PictureBox6.Width, PictureBox6.Height), GraphicsUnit.Pixel)
         ElseIf whichpanel = 2 Then
@@ -191,14 +190,15 @@ Partial Public Class Form1
 
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
 
+        Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         Inter.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        g.ReleaseHdc(hdc)
 
         'Draw Results
         PictureBox6.Image = MyBitmap
 
         'Dispose of things
-        g.ReleaseHdc(hdc)
         g.Dispose()
         GC.Collect()
         MyBitmap = Nothing

@@ -13,6 +13,38 @@ Partial Public Class Form1
     'declare items for 10 slideshow icons
 
     ''' <summary>
+    ''' This builds tile Program1 from the entry numbered ProgNumber itself, with its background from
+    ''' Prog1xy, as Program10_Create does for Program10.
+    ''' </summary>
+    Sub Program1_Create()
+        Dim ImgFact As ImagingFactory
+        ImgFact = New ImagingFactoryClass()
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim gr As Graphics = Graphics.FromImage(bmp)
+        AppRef = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("img")
+        AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
+        Dim h As IImage
+        gr.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, ProgWidth, ProgHeight), New Rectangle(Prog1xy.X, Prog1xy.Y, ProgWidth, ProgHeight), GraphicsUnit.Pixel)
+        If xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("syscreated") = "0" Then
+            ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
+            h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
+        Else
+            attrp.SetColorKey(Color.Magenta, Color.Magenta)
+            gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
+        End If
+        timedraws1.Alignment = StringAlignment.Center
+        timedraws1.LineAlignment = StringAlignment.Far
+        gr.DrawString(xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("name"), New Font("Arial", 7, FontStyle.Regular), New SolidBrush(Color.White), 30, 58, timedraws1)
+        Program1.Image = bmp
+        Program1.Tag = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("path")
+        Program1.Name = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("param")
+        gr.Dispose()
+        bmp = Nothing
+    End Sub
+
+    ''' <summary>
     ''' This builds tile Program2. Before it runs, xmldoc must be loaded, HomeBack.Image must be
     ''' set, and timedraws1 and attrp must be created.
     ''' </summary>
@@ -24,7 +56,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         ' Each tile reads the element named "Program" plus an offset from ProgNumber, here
         ' ProgNumber plus 1. If that element or the Programs element is absent, the indexer
         ' returns Nothing and this line throws a NullReferenceException.
@@ -42,7 +73,9 @@ Partial Public Class Form1
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 1).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
             ' The factory image is stretched to fill the whole ProgWidth by ProgHeight tile.
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             ' attrp is shared by every tile, and the key is set again before each use.
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
@@ -66,7 +99,6 @@ Partial Public Class Form1
         App = Nothing
         ' The device context must be released before the Graphics is disposed. hdc is a shared
         ' field, and each tile overwrites it with its own context.
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -81,7 +113,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -90,7 +121,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -101,7 +134,6 @@ Partial Public Class Form1
         Program3.Image = bmp
         Program3.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("path")
         Program3.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("param")
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -117,7 +149,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
@@ -125,7 +156,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -137,7 +170,6 @@ Partial Public Class Form1
         Program4.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("path")
         Program4.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -151,7 +183,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -160,7 +191,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -172,7 +205,6 @@ Partial Public Class Form1
         Program5.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("path")
         Program5.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -185,7 +217,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -194,7 +225,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -206,7 +239,6 @@ Partial Public Class Form1
         Program6.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("path")
         Program6.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -220,7 +252,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -228,7 +259,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -240,7 +273,6 @@ Partial Public Class Form1
         Program7.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("path")
         Program7.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -254,7 +286,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -262,7 +293,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -274,7 +307,6 @@ Partial Public Class Form1
         Program8.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("path")
         Program8.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -288,7 +320,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -296,7 +327,9 @@ Partial Public Class Form1
         'Draw image
         If xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("syscreated") = "0" Then
             ImgFact.CreateImageFromFile(AppRef, h)
+            hdc = gr.GetHdc()
             h.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -308,7 +341,6 @@ Partial Public Class Form1
         Program9.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("path")
         Program9.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("param")
         App = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -324,7 +356,6 @@ Partial Public Class Form1
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         'get device context from the Bitmap's Graphics object
-        hdc = gr.GetHdc()
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
@@ -335,7 +366,9 @@ Partial Public Class Form1
             ' This branch loads into the class-level img rather than a local, so img keeps the
             ' last icon loaded here until the next call replaces it.
             ImgFact.CreateImageFromFile(AppRef, img)
+            hdc = gr.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            gr.ReleaseHdc(hdc)
         Else
             attrp.SetColorKey(Color.Magenta, Color.Magenta)
             gr.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, ProgWidth, ProgHeight), 0, 0, ProgWidth, ProgHeight, GraphicsUnit.Pixel, attrp)
@@ -348,7 +381,6 @@ Partial Public Class Form1
         Program10.Tag = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("path")
         Program10.Name = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("param")
         bmp = Nothing
-        gr.ReleaseHdc(hdc)
         gr.Dispose()
     End Sub
 

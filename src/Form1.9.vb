@@ -10,7 +10,6 @@ Partial Public Class Form1
 #Region "ApplicationVariables"
 
 #End Region
-    Private Const CSIDL_PROGRAM_FILES As Integer = &H26
 
     ''' <summary>
     ''' Puts the favourite icons back in their fixed slots and reloads them from the XML, throwing

@@ -27,7 +27,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         ' The element name is built from the page offset. For example, ProgNumber = 8 reads
         ' "Program9". If there is no such element, Item returns Nothing and the GetAttribute call
@@ -50,7 +49,9 @@ Partial Public Class Form1
             Factory.CreateImageFromFile(AppRef, img)
             ' This draws through the device context taken from g above. It is stretched to fill
             ' the whole tile rectangle.
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             ' attrp is shared by all tiles, so the key is set again before each use. Every magenta
             ' pixel of the icon is left out, letting the background show through.
@@ -81,7 +82,6 @@ Partial Public Class Form1
         MainImage = Nothing
 
         ' The device context is released before g is disposed, and only after every drawing call.
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -96,7 +96,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -105,7 +104,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -121,7 +122,6 @@ Partial Public Class Form1
         Program12.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -136,7 +136,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -145,7 +144,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -161,7 +162,6 @@ Partial Public Class Form1
         Program13.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -176,7 +176,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -185,7 +184,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -201,7 +202,6 @@ Partial Public Class Form1
         Program14.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -216,7 +216,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -225,7 +224,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -241,7 +242,6 @@ Partial Public Class Form1
         Program15.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -256,7 +256,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -265,7 +264,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -281,7 +282,6 @@ Partial Public Class Form1
         Program16.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -296,7 +296,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("img"), String)
@@ -306,7 +305,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -322,7 +323,6 @@ Partial Public Class Form1
         Program17.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 
@@ -337,7 +337,6 @@ Partial Public Class Form1
         Dim Factory As New OpenNETCF.Drawing.Imaging.ImagingFactory
 
         g = Graphics.FromImage(MainImage)
-        hdc = g.GetHdc()
 
         AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("img"), String)
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -346,7 +345,9 @@ Partial Public Class Form1
 
         If xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("syscreated") = "0" Then
             Factory.CreateImageFromFile(AppRef, img)
+            hdc = g.GetHdc()
             img.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, Me.ProgWidth, Me.ProgHeight), Nothing)
+            g.ReleaseHdc(hdc)
         Else
             Me.attrp.SetColorKey(Color.Magenta, Color.Magenta)
             g.DrawImage(New Bitmap(AppRef), New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), 0, 0, Me.ProgWidth, Me.ProgHeight, GraphicsUnit.Pixel, Me.attrp)
@@ -362,7 +363,6 @@ Partial Public Class Form1
         Program18.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        g.ReleaseHdc(hdc)
         g.Dispose()
     End Sub
 #End Region

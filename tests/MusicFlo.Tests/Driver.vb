@@ -1,0 +1,70 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts Form1 as the program does, on fresh copies of the shipped data files, and raises its
+''' controls' events the way a tap, a tap-and-hold or a timer would.
+''' </summary>
+Public Module Driver
+    Private ReadOnly Pristine As New Dictionary(Of String, Byte())
+    Public ReadOnly Folder As String = Path.GetDirectoryName(GetType(MusicFlo.Form1).Assembly.Location)
+
+    ''' <summary>Restores MusicFlo.xml, Config.xml and Weather.xml, then creates and shows Form1.</summary>
+    Public Function Start(Optional ByVal edit As Action(Of String) = Nothing) As MusicFlo.Form1
+        For Each name As String In {"MusicFlo.xml", "Config.xml", "Weather.xml"}
+            If Not Pristine.ContainsKey(name) Then Pristine(name) = File.ReadAllBytes(Path.Combine(Folder, name))
+            File.WriteAllBytes(Path.Combine(Folder, name), Pristine(name))
+        Next
+        If edit IsNot Nothing Then edit(Folder)
+        Dim form As New MusicFlo.Form1
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    Public Function GetField(ByVal form As Object, ByVal name As String) As Object
+        Return GetType(MusicFlo.Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+    End Function
+
+    Public Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
+        GetType(MusicFlo.Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, value)
+    End Sub
+
+    Public Function CallPrivate(ByVal form As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return GetType(MusicFlo.Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
+    End Function
+
+    ''' <summary>Puts the pointer on the control (at its centre unless told) and raises Click.</summary>
+    Public Sub Tap(ByVal target As Control, Optional ByVal at As Point? = Nothing, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Dim where As Point = If(at, New Point(target.Width \ 2, target.Height \ 2))
+        Cursor.Position = target.PointToScreen(where)
+        Invoke(target, "OnClick", New MouseEventArgs(button, 1, where.X, where.Y, 0))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A tap-and-hold: the pointer on the control, then the context menu's Popup.</summary>
+    Public Sub Hold(ByVal target As Control, ByVal menu As ContextMenu, Optional ByVal at As Point? = Nothing)
+        Dim where As Point = If(at, New Point(target.Width \ 2, target.Height \ 2))
+        Cursor.Position = target.PointToScreen(where)
+        Invoke(menu, "OnPopup", EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Invoke(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
+        Dim m As MethodInfo = Nothing
+        Dim t As Type = target.GetType()
+        While m Is Nothing
+            m = t.GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).FirstOrDefault(Function(x) x.Name = method AndAlso x.GetParameters().Length = 1)
+            t = t.BaseType
+        End While
+        m.Invoke(target, {e})
+    End Sub
+
+    Public Function Doc(ByVal name As String) As XmlDocument
+        Dim x As New XmlDocument
+        x.Load(Path.Combine(Folder, name))
+        Return x
+    End Function
+End Module
