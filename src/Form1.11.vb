@@ -216,6 +216,7 @@ Partial Public Class Form1
         Next
         EventBox.Visible = False
         S2PBox.Visible = (whichpanel = 1)
+        S2PUp = 0
         If whichpanel = 4 Then
             HomeBack.ContextMenu = ContextMenu6
         Else
@@ -224,6 +225,10 @@ Partial Public Class Form1
         If whichpanel = 1 Then
             Load_Home()
             Create_Slider_Home()
+            ' The music drawer rests with its strip just above the tab bar.
+            S2PBox.Top = 268
+            Draw_S2P()
+            S2PBox.BringToFront()
         ElseIf whichpanel = 2 Then
             HomeBack.Image = Load_Back(2)
             Load_Progs()

@@ -52,6 +52,15 @@ Public Module Driver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Taps the tab bar's cell of the panel and lets Timer4 slide the lit tab there.</summary>
+    Public Sub GoToPanel(ByVal form As MusicFlo.Form1, ByVal panel As Integer)
+        Tap(form.PictureBox1, New Point((panel - 1) * 48 + 24, 20))
+        While form.Timer4.Enabled
+            Invoke(form.Timer4, "OnTick", EventArgs.Empty)
+        End While
+        Application.DoEvents()
+    End Sub
+
     Public Sub Invoke(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         Dim m As MethodInfo = Nothing
         Dim t As Type = target.GetType()
