@@ -76,6 +76,7 @@ Partial Public Class Form1
             SetPanel.Bounds = New Rectangle(0, 0, 240, 320)
             SetPanel.Visible = False
         Next
+        System_Colours(Me)
         ' The title editor waits behind the top bar until ContextMenu3 brings it up.
         TopBarText.Visible = False
         MenuItem1.Text = "Cancel"
@@ -88,6 +89,23 @@ Partial Public Class Form1
         Load_Panel()
         Timer1.Interval = 1000
         Timer1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Mono paints buttons and lists in their parent's colour with the form's text colour, both
+    ''' black here; the phone drew them in the system's colours.
+    ''' </summary>
+    Private Sub System_Colours(ByVal parent As Control)
+        For Each Child As Control In parent.Controls
+            If TypeOf Child Is Button Then
+                Child.BackColor = SystemColors.Control
+                Child.ForeColor = SystemColors.ControlText
+            ElseIf TypeOf Child Is ListControl Or TypeOf Child Is TreeView Then
+                Child.BackColor = SystemColors.Window
+                Child.ForeColor = SystemColors.WindowText
+            End If
+            System_Colours(Child)
+        Next
     End Sub
 
     ''' <summary>
