@@ -136,6 +136,8 @@ Partial Public Class Form1
                 ProgNameText.Text = Path.GetFileNameWithoutExtension(Picked)
                 CreateIcon(GetIcons(ProgPath.Text))
             End If
+        ElseIf whatami = 4 Then
+            URLBox.Text = File.ReadAllLines(Picked).First(Function(l) l.StartsWith("URL=")).Substring(4)
         End If
         TreeCancel_Click(sender, e)
     End Sub

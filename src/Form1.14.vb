@@ -19,6 +19,71 @@ Partial Public Class Form1
         Load_Favs()
         Paint_TopBar()
     End Sub
+    Private InputPanel1 As New Microsoft.WindowsCE.Forms.InputPanel
+
+    ''' <summary>A tap on a favourite puts it in the preview.</summary>
+    Private Sub Favorite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Favorite1.Click, Favorite2.Click, Favorite3.Click, Favorite4.Click
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
+        Dim Fave As PictureBox = sender
+        FavoritePreview.Image = Fave.Image
+        FavoritePreview.Tag = Fave.Tag
+        PreviewLabel.Text = Fave.Name
+        WhichFav = FavInt + Array.IndexOf(New PictureBox() {Favorite1, Favorite2, Favorite3, Favorite4}, Fave)
+    End Sub
+
+    Private Sub FavoritePreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FavoritePreview.Click
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
+        System.Diagnostics.Process.Start(browser, FavoritePreview.Tag)
+    End Sub
+
+    ''' <summary>
+    ''' Tap-and-hold on a favourite, or on the preview label for the previewed one: its settings
+    ''' in WebSetPanel.
+    ''' </summary>
+    Private Sub ContextMenu2_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu2.Popup
+        Dim Faves() As PictureBox = {Favorite1, Favorite2, Favorite3, Favorite4}
+        Dim Place As Integer = Array.FindIndex(Faves, Function(f) f.Bounds.Contains(PointToClient(MousePosition)))
+        If Place < 0 Then Place = Math.Max(0, Array.FindIndex(Faves, Function(f) f.Tag = FavoritePreview.Tag))
+        WhichFav = FavInt + Place
+        URLBox.Text = Faves(Place).Tag
+        PictureBox7.Image = Faves(Place).Image
+        SaveButton.Visible = False
+        WebSetPanel.Visible = True
+        WebSetPanel.BringToFront()
+    End Sub
+
+    ''' <summary>Asks the preview service for a picture of the site (the typed address after "www.").</summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim Client As New System.Net.WebClient
+        preview = New Bitmap(New System.IO.MemoryStream(Client.DownloadData(xmlconfig.DocumentElement.Item("Preview").GetAttribute("ref") + Uri.EscapeDataString("www." + URLBox.Text))))
+        PictureBox7.Image = preview
+        SaveButton.Visible = True
+    End Sub
+
+    ''' <summary>Saves the previewed picture in Icons and the favourite with it.</summary>
+    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        preview.Save(MyDirectory + "/Icons/Favorite" + WhichFav.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        Dim Entry As XmlElement = xmldoc.DocumentElement.Item("Favorites").Item("Favorite" + WhichFav.ToString)
+        Entry.SetAttribute("url", URLBox.Text)
+        Entry.SetAttribute("name", URLBox.Text)
+        Entry.SetAttribute("img", "#@MusicFlo#/Icons/Favorite" + WhichFav.ToString + ".png")
+        xmldoc.Save(MyDirectory + "\MusicFlo.xml")
+        WebSetPanel.Visible = False
+        Load_Favs()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        whatami = 4
+        Fill_Tree(getPath(CSIDL_FAVORITES))
+    End Sub
+
+    Private Sub URLBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles URLBox.GotFocus
+        InputPanel1.Enabled = True
+    End Sub
+
+    Private Sub WebSetPanel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebSetPanel.GotFocus
+        InputPanel1.Enabled = False
+    End Sub
 #End Region
 
 End Class

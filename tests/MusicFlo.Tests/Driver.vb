@@ -24,6 +24,22 @@ Public Module Driver
         Return form
     End Function
 
+    ''' <summary>Starts the web-services stand-in on a free port of 127.0.0.1 and returns the port.</summary>
+    Public Function StartServices(ByRef server As WebServices.Server) As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        server = New WebServices.Server(port)
+        Return port
+    End Function
+
+    ''' <summary>Replaces text in one of the data files in the program's folder.</summary>
+    Public Sub EditFile(ByVal name As String, ByVal find As String, ByVal replacement As String)
+        Dim file As String = Path.Combine(Folder, name)
+        IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace(find, replacement))
+    End Sub
+
     Public Function GetField(ByVal form As Object, ByVal name As String) As Object
         Return GetType(MusicFlo.Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
     End Function
