@@ -278,6 +278,19 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Load_Weather(ByVal n As Integer)
         Dim City As XmlElement = xmlweatherdoc.DocumentElement.Item(whichcity)
+        If n = 1 Then
+            Dim Location As XmlElement = City.Item("Location")
+            Try
+                Dim Answer As New XmlDocument
+                Answer.LoadXml(New System.Net.WebClient().DownloadString(xmlweatherdoc.DocumentElement.GetAttribute("service") + "?continent=" + Uri.EscapeDataString(Location.GetAttribute("continent")) + "&country=" + Uri.EscapeDataString(Location.GetAttribute("country")) + "&state=" + Uri.EscapeDataString(Location.GetAttribute("state")) + "&city=" + Uri.EscapeDataString(Location.GetAttribute("city"))))
+                For Each Part As XmlElement In Answer.DocumentElement.ChildNodes
+                    City.ReplaceChild(xmlweatherdoc.ImportNode(Part, True), City.Item(Part.Name))
+                Next
+                xmlweatherdoc.Save(MyDirectory + "\Weather.xml")
+            Catch ex As System.Net.WebException
+                ' The service does not know the place or cannot be reached: the stored conditions stay.
+            End Try
+        End If
         Dim bb As New Bitmap(240, 320)
         Dim g As Graphics = Graphics.FromImage(bb)
         Dim white As New SolidBrush(Color.White)

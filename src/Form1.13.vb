@@ -138,6 +138,14 @@ Partial Public Class Form1
             End If
         ElseIf whatami = 4 Then
             URLBox.Text = File.ReadAllLines(Picked).First(Function(l) l.StartsWith("URL=")).Substring(4)
+        ElseIf whatami = 5 Then
+            BGText.Text = Picked
+            BackPreview.Image = New Bitmap(Picked)
+            BackClearButton.Visible = True
+            BGButton.Visible = True
+        ElseIf whatami = 6 Then
+            WeatherSetPic.Image = New Bitmap(Picked)
+            WeatherSetPic.Tag = Picked
         End If
         TreeCancel_Click(sender, e)
     End Sub

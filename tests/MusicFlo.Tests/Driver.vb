@@ -34,6 +34,23 @@ Public Module Driver
         Return port
     End Function
 
+    ''' <summary>Makes a folder in My Documents holding one plain picture of the colour; returns the picture's path.</summary>
+    Public Function MakePicture(ByVal colour As Color) As String
+        Dim pictures As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "MusicFloTestPictures")
+        Directory.CreateDirectory(pictures)
+        Dim picture As New Bitmap(60, 60)
+        Graphics.FromImage(picture).Clear(colour)
+        picture.Save(Path.Combine(pictures, "picture.png"), Imaging.ImageFormat.Png)
+        Return Path.Combine(pictures, "picture.png")
+    End Function
+
+    ''' <summary>Selects the picture MakePicture made in the picker and taps Select.</summary>
+    Public Sub PickPicture(ByVal form As MusicFlo.Form1)
+        Dim folderNode As TreeNode = form.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "MusicFloTestPictures")
+        form.TreeView1.SelectedNode = folderNode.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "picture.png")
+        Tap(form.TreeSelect)
+    End Sub
+
     ''' <summary>Replaces text in one of the data files in the program's folder.</summary>
     Public Sub EditFile(ByVal name As String, ByVal find As String, ByVal replacement As String)
         Dim file As String = Path.Combine(Folder, name)

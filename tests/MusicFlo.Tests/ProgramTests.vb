@@ -25,11 +25,7 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub HoldPickPictureAndSaveRewritesTheTile()
-        Dim pictures As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "MusicFloTestPictures")
-        Directory.CreateDirectory(pictures)
-        Dim red As New Bitmap(60, 60)
-        Graphics.FromImage(red).Clear(Color.Red)
-        red.Save(Path.Combine(pictures, "red.png"), Imaging.ImageFormat.Png)
+        Dim picture As String = MakePicture(Color.Red)
         Try
             Using form As MusicFlo.Form1 = Start()
                 GoToPanel(form, 2)
@@ -41,9 +37,7 @@ Public Class ProgramTests
 
                 Tap(form.ProgPic)
                 Assert.True(form.TreeView1.Visible)
-                Dim folderNode As TreeNode = form.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "MusicFloTestPictures")
-                form.TreeView1.SelectedNode = folderNode.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "red.png")
-                Tap(form.TreeSelect)
+                PickPicture(form)
                 Assert.False(form.TreeView1.Visible)
                 Assert.NotNull(form.ProgPic.Image)
 
@@ -55,14 +49,14 @@ Public Class ProgramTests
                 Assert.Equal("/usr/bin/touch", Entry(1).GetAttribute("path"))
                 Assert.Equal("/tmp/made-by-tile", Entry(1).GetAttribute("param"))
                 Assert.Equal("Made", Entry(1).GetAttribute("name"))
-                Assert.Equal(Path.Combine(pictures, "red.png"), Entry(1).GetAttribute("img"))
+                Assert.Equal(picture, Entry(1).GetAttribute("img"))
                 Assert.Equal("0", Entry(1).GetAttribute("syscreated"))
                 Assert.Equal("/usr/bin/touch", form.Program2.Tag)
                 Assert.Equal("/tmp/made-by-tile", form.Program2.Name)
                 Assert.Equal(Color.Red.ToArgb(), CType(form.Program2.Image, Bitmap).GetPixel(30, 20).ToArgb())
             End Using
         Finally
-            Directory.Delete(pictures, True)
+            Directory.Delete(Path.GetDirectoryName(picture), True)
         End Try
     End Sub
 
