@@ -8,14 +8,12 @@ Imports System.Reflection
 ''' controls' events the way a tap, a tap-and-hold or a timer would.
 ''' </summary>
 Public Module Driver
-    Private ReadOnly Pristine As New Dictionary(Of String, Byte())
     Public ReadOnly Folder As String = Path.GetDirectoryName(GetType(MusicFlo.Form1).Assembly.Location)
 
-    ''' <summary>Restores MusicFlo.xml, Config.xml and Weather.xml, then creates and shows Form1.</summary>
+    ''' <summary>Copies the shipped MusicFlo.xml, Config.xml and Weather.xml beside the program, then creates and shows Form1.</summary>
     Public Function Start(Optional ByVal edit As Action(Of String) = Nothing) As MusicFlo.Form1
         For Each name As String In {"MusicFlo.xml", "Config.xml", "Weather.xml"}
-            If Not Pristine.ContainsKey(name) Then Pristine(name) = File.ReadAllBytes(Path.Combine(Folder, name))
-            File.WriteAllBytes(Path.Combine(Folder, name), Pristine(name))
+            File.Copy(Path.Combine(Folder, "Shipped", name), Path.Combine(Folder, name), True)
         Next
         If edit IsNot Nothing Then edit(Folder)
         Dim form As New MusicFlo.Form1
