@@ -82,6 +82,20 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub TopBarTurnsContactsBackAndWraps()
+        Using form As MusicFlo.Form1 = Start()
+            GoToPanel(form, 3)
+            Tap(form.TopBar)
+            Assert.Equal(9, GetField(form, "ContactNumber"))
+            Assert.Equal("Contact9", form.Program10.Name)
+            Assert.Equal(15, form.Program10.Left)
+            Tap(form.TopBar)
+            Assert.Equal(0, GetField(form, "ContactNumber"))
+            Assert.Equal("555-0101", form.Program1.Tag)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MusicDrawerGoesUpAndDown()
         Registry.SetValue("HKEY_CURRENT_USER\Software\TALLENEX\S2P\", "CurrentTitle", "Test Song")
         Using form As MusicFlo.Form1 = Start()
