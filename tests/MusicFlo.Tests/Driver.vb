@@ -49,6 +49,15 @@ Public Module Driver
         Tap(form.TreeSelect)
     End Sub
 
+    ''' <summary>Waits up to five seconds for a started program to make the file.</summary>
+    Public Function WaitForFile(ByVal file As String) As Boolean
+        For i As Integer = 1 To 50
+            If IO.File.Exists(file) Then Return True
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
     ''' <summary>Replaces text in one of the data files in the program's folder.</summary>
     Public Sub EditFile(ByVal name As String, ByVal find As String, ByVal replacement As String)
         Dim file As String = Path.Combine(Folder, name)

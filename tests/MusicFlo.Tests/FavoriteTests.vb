@@ -72,11 +72,7 @@ Public Class FavoriteTests
                                              End Sub)
             GoToPanel(form, 5)
             Tap(form.FavoritePreview)
-            For i As Integer = 1 To 50
-                If File.Exists(visited) Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.True(File.Exists(visited))
+            Assert.True(WaitForFile(visited))
         End Using
         File.Delete(visited)
     End Sub

@@ -14,11 +14,7 @@ Public Class ProgramTests
             Threading.Thread.Sleep(1000)
             Assert.False(File.Exists(made))
             Tap(form.Program1)
-            For i As Integer = 1 To 50
-                If File.Exists(made) Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.True(File.Exists(made))
+            Assert.True(WaitForFile(made))
         End Using
         File.Delete(made)
     End Sub
