@@ -119,7 +119,9 @@ Partial Public Class Form1
         rhour = time.Hour
         rminute = time.Minute
         minute = time.ToString("mm")
-        tod = time.ToString("tt", Globalization.CultureInfo.InvariantCulture)
+        ' AM/PM shows only with the 12-hour clock and AMPref on.
+        tod = ""
+        If xmlconfig.DocumentElement.Item("Clock").Item("HourPref").GetAttribute("ref") <> "1" AndAlso xmlconfig.DocumentElement.Item("Clock").Item("AMPref").GetAttribute("ref") = "1" Then tod = time.ToString("tt", Globalization.CultureInfo.InvariantCulture)
         If xmlconfig.DocumentElement.Item("Clock").Item("HourPref").GetAttribute("ref") = "1" Then
             hour = time.ToString("HH")
         Else
@@ -135,9 +137,7 @@ Partial Public Class Form1
         right.Alignment = StringAlignment.Far
         g.Clear(Color.Black)
         g.DrawString(Service, barfont, New SolidBrush(Color.White), 3, 4)
-        Dim clock As String = hour + ":" + minute
-        If xmlconfig.DocumentElement.Item("Clock").Item("HourPref").GetAttribute("ref") <> "1" AndAlso xmlconfig.DocumentElement.Item("Clock").Item("AMPref").GetAttribute("ref") = "1" Then clock = clock + " " + tod
-        g.DrawString(BatteryLevel + "   " + clock, barfont, New SolidBrush(Color.White), 237, 4, right)
+        g.DrawString((BatteryLevel + "   " + hour + ":" + minute + " " + tod).TrimEnd, barfont, New SolidBrush(Color.White), 237, 4, right)
         g.Dispose()
         StatusBar.Image = bar
 
@@ -171,9 +171,7 @@ Partial Public Class Form1
             g.DrawString(hour, clockfont, white, New Rectangle(HourBoxXY, HourBoxSize), centre)
             g.DrawString(":", clockfont, white, New Rectangle(HourBoxXY.X + HourBoxSize.Width, HourBoxXY.Y, MinuteBoxXY.X - HourBoxXY.X - HourBoxSize.Width, HourBoxSize.Height), centre)
             g.DrawString(minute, clockfont, white, New Rectangle(MinuteBoxXY, MinuteBoxSize), centre)
-            If xmlconfig.DocumentElement.Item("Clock").Item("HourPref").GetAttribute("ref") <> "1" AndAlso xmlconfig.DocumentElement.Item("Clock").Item("AMPref").GetAttribute("ref") = "1" Then
-                g.DrawString(tod, rowfont, white, MinuteBoxXY.X + MinuteBoxSize.Width, MinuteBoxXY.Y + 40)
-            End If
+            g.DrawString(tod, rowfont, white, MinuteBoxXY.X + MinuteBoxSize.Width, MinuteBoxXY.Y + 40)
             CallNum = SystemState.PhoneMissedCalls.ToString
             MailNum = SystemState.MessagingTotalEmailUnread.ToString
             SMSNum = SystemState.MessagingSmsUnread.ToString
