@@ -59,6 +59,7 @@ Partial Public Class Form1
     ''' closes. Otherwise a tap is "previous page" on Contacts and Web Faves.
     ''' </summary>
     Private Sub TopBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TopBar.Click
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
         If ringerboxthere = 1 Then
             Dim x As Integer = MousePosition.X
             ringerboxthere = 0

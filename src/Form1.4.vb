@@ -177,6 +177,7 @@ Partial Public Class Form1
     ''' home panel, on front.
     ''' </summary>
     Private Sub HomeBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HomeBack.Click
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
         If whichpanel = 1 Then
             If front = 0 Then
                 Dim databarone As Point = New Point(xmlconfig.DocumentElement.Item("Databar").GetAttribute("x"), xmlconfig.DocumentElement.Item("Databar").GetAttribute("y"))

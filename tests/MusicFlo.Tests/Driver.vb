@@ -84,10 +84,9 @@ Public Module Driver
         Application.DoEvents()
     End Sub
 
-    ''' <summary>A tap-and-hold: the pointer on the control, then the context menu's Popup.</summary>
+    ''' <summary>A tap-and-hold as Mono raises it: a right-button Click on the control, then the context menu's Popup.</summary>
     Public Sub Hold(ByVal target As Control, ByVal menu As ContextMenu, Optional ByVal at As Point? = Nothing)
-        Dim where As Point = If(at, New Point(target.Width \ 2, target.Height \ 2))
-        Cursor.Position = target.PointToScreen(where)
+        Tap(target, at, MouseButtons.Right)
         Invoke(menu, "OnPopup", EventArgs.Empty)
         Application.DoEvents()
     End Sub

@@ -96,6 +96,27 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub TapAndHoldOnlyOpensTheSettings()
+        Using form As MusicFlo.Form1 = Start()
+            GoToPanel(form, 4)
+            Hold(form.HomeBack, form.ContextMenu6)
+            Assert.True(form.WeatherConfigPanel.Visible)
+            Assert.Equal("current", form.HomeBack.Tag)
+            Assert.Equal("City1", GetField(form, "whichcity"))
+            Tap(form.Button6)
+
+            GoToPanel(form, 3)
+            Tap(form.PictureBox6)
+            Hold(form.TopBar, form.ContextMenu3)
+            Assert.Equal("More Contacts", form.TopBarText.Text)
+            form.TopBarText.Text = "Family"
+            Tap(form.TobBarButton)
+            Assert.Equal(9, GetField(form, "ContactNumber"))
+            Assert.Equal("Family", Doc("MusicFlo.xml").DocumentElement("ContactPages")("Page1").GetAttribute("title"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MusicDrawerGoesUpAndDown()
         Registry.SetValue("HKEY_CURRENT_USER\Software\TALLENEX\S2P\", "CurrentTitle", "Test Song")
         Using form As MusicFlo.Form1 = Start()
