@@ -65,11 +65,11 @@ Public Class BackgroundTests
     End Sub
 
     <Fact>
-    Public Sub PictureSavedAsContactsBackgroundShowsUnderTheTiles()
+    Public Sub PictureSavedAsWebFavesBackgroundShowsUnderTheFavorites()
         Dim picture As String = MakePicture(Color.Red)
         Try
             Using form As MusicFlo.Form1 = Start()
-                GoToPanel(form, 3)
+                GoToPanel(form, 5)
                 Hold(form.HomeBack, form.ContextMenu4)
                 Tap(form.HomeBack)
                 Tap(form.BackPreview)
@@ -77,15 +77,15 @@ Public Class BackgroundTests
                 Assert.Equal(picture, form.BGText.Text)
                 Assert.True(form.BackClearButton.Visible)
                 Tap(form.BGButton)
-                Assert.Equal(picture, Doc("MusicFlo.xml").DocumentElement("Backgrounds")("Back3").GetAttribute("ref"))
+                Assert.Equal(picture, Doc("MusicFlo.xml").DocumentElement("Backgrounds")("Back4").GetAttribute("ref"))
                 Assert.Equal(Color.Red.ToArgb(), CType(form.HomeBack.Image, Bitmap).GetPixel(5, 130).ToArgb())
-                Assert.True(form.Program1.Visible)
+                Assert.True(form.Favorite1.Visible)
 
                 Hold(form.HomeBack, form.ContextMenu4)
                 Tap(form.HomeBack)
                 Tap(form.BackClearButton)
                 Tap(form.BGButton)
-                Assert.Equal("", Doc("MusicFlo.xml").DocumentElement("Backgrounds")("Back3").GetAttribute("ref"))
+                Assert.Equal("", Doc("MusicFlo.xml").DocumentElement("Backgrounds")("Back4").GetAttribute("ref"))
                 Assert.NotEqual(Color.Red.ToArgb(), CType(form.HomeBack.Image, Bitmap).GetPixel(5, 130).ToArgb())
             End Using
         Finally
