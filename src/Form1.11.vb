@@ -202,7 +202,6 @@ Partial Public Class Form1
         g.Dispose()
         HomeBack.Image = bb
         EventBox.Visible = (front = 1)
-        EventBox.BringToFront()
     End Sub
 
     ''' <summary>
@@ -231,6 +230,7 @@ Partial Public Class Form1
             Fave.Visible = (whichpanel = 5)
         Next
         EventBox.Visible = False
+        EventBox.BringToFront()
         S2PBox.Visible = (whichpanel = 1)
         S2PUp = 0
         If whichpanel = 4 Then
