@@ -64,8 +64,10 @@ Partial Public Class Form1
         Load_Progs()
     End Sub
 
+    ''' <summary>Hides the panel and drops what a pick changed in the document (syscreated).</summary>
     Private Sub ProgCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProgCancel.Click
         ProgSetPanel.Visible = False
+        xmldoc.Load(MyDirectory + "\MusicFlo.xml")
     End Sub
 
     Private Sub ProgClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProgClear.Click
@@ -127,15 +129,15 @@ Partial Public Class Form1
             previewpath = Picked
             xmldoc.DocumentElement.Item("Programs").Item("Program" + ProgSaveNumber).SetAttribute("syscreated", "0")
         ElseIf whatami = 2 Or whatami = 3 Then
+            ' A shortcut gives its target as the path; the name is the picked file's, the icon the path's.
+            ProgPath.Text = Picked
             If Path.GetExtension(Picked).ToLower = ".lnk" Then
                 Dim Target As New StringBuilder(260)
                 SHGetShortcutTarget(New StringBuilder(Picked), Target, 260)
                 ProgPath.Text = Target.ToString
-            Else
-                ProgPath.Text = Picked
-                ProgNameText.Text = Path.GetFileNameWithoutExtension(Picked)
-                CreateIcon(GetIcons(ProgPath.Text))
             End If
+            ProgNameText.Text = Path.GetFileNameWithoutExtension(Picked)
+            CreateIcon(GetIcons(ProgPath.Text))
         ElseIf whatami = 4 Then
             URLBox.Text = File.ReadAllLines(Picked).First(Function(l) l.StartsWith("URL=")).Substring(4)
         ElseIf whatami = 5 Then

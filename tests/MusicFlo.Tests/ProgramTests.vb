@@ -58,20 +58,29 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub ClearEmptiesTheEntryAndCancelChangesNothing()
-        Using form As MusicFlo.Form1 = Start()
-            GoToPanel(form, 2)
-            Hold(form.Program2, form.ContextMenu1)
-            form.ProgPath.Text = "/bin/false"
-            Tap(form.ProgCancel)
-            Assert.False(form.ProgSetPanel.Visible)
-            Assert.Equal("/bin/date", Entry(1).GetAttribute("path"))
+        Dim picture As String = MakePicture(Color.Red)
+        Try
+            Using form As MusicFlo.Form1 = Start(Sub(folder) EditFile("MusicFlo.xml", "/bin/date"" param="""" img=""#@MusicFlo#/Icons/program.png"" syscreated=""0", "/bin/date"" param="""" img=""#@MusicFlo#/Icons/program.png"" syscreated=""1"))
+                GoToPanel(form, 2)
+                Hold(form.Program2, form.ContextMenu1)
+                form.ProgPath.Text = "/bin/false"
+                Tap(form.ProgPic)
+                PickPicture(form)
+                Tap(form.ProgCancel)
+                Assert.False(form.ProgSetPanel.Visible)
+                Assert.Equal("/bin/date", Entry(1).GetAttribute("path"))
 
-            Hold(form.Program1, form.ContextMenu1)
-            Tap(form.ProgClear)
-            Assert.Equal("", Entry(0).GetAttribute("path"))
-            Assert.Equal("", Entry(0).GetAttribute("name"))
-            Assert.Equal("#@MusicFlo#/Icons/blank.png", Entry(0).GetAttribute("img"))
-            Assert.Equal("", form.Program1.Tag)
-        End Using
+                ' Clear saves the whole document: the cancelled pick must not go with it.
+                Hold(form.Program1, form.ContextMenu1)
+                Tap(form.ProgClear)
+                Assert.Equal("", Entry(0).GetAttribute("path"))
+                Assert.Equal("", Entry(0).GetAttribute("name"))
+                Assert.Equal("#@MusicFlo#/Icons/blank.png", Entry(0).GetAttribute("img"))
+                Assert.Equal("", form.Program1.Tag)
+                Assert.Equal("1", Entry(1).GetAttribute("syscreated"))
+            End Using
+        Finally
+            Directory.Delete(Path.GetDirectoryName(picture), True)
+        End Try
     End Sub
 End Class
