@@ -295,9 +295,6 @@ Partial Public Class Form1
         Dim centre As New StringFormat
         centre.Alignment = StringAlignment.Center
         g.DrawImage(New Bitmap(xmlweatherdoc.DocumentElement.GetAttribute("back").Replace("#@MusicFlo#", MyDirectory)), New Rectangle(0, 0, 240, 320))
-        ' The left and right edges switch cities (HomeBack_Click).
-        g.DrawString("<", New Font("Tahoma", 16, FontStyle.Bold), white, 20, 150, centre)
-        g.DrawString(">", New Font("Tahoma", 16, FontStyle.Bold), white, 220, 150, centre)
         If HomeBack.Tag = "5day" Then
             For d As Integer = 1 To 5
                 Dim Day As XmlElement = City.Item("Day" & d.ToString)

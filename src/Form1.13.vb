@@ -139,7 +139,12 @@ Partial Public Class Form1
             ProgNameText.Text = Path.GetFileNameWithoutExtension(Picked)
             CreateIcon(GetIcons(ProgPath.Text))
         ElseIf whatami = 4 Then
-            URLBox.Text = File.ReadAllLines(Picked).First(Function(l) l.StartsWith("URL=")).Substring(4)
+            For Each UrlLine As String In File.ReadAllLines(Picked)
+                If UrlLine.StartsWith("URL=") Then
+                    URLBox.Text = UrlLine.Substring(4)
+                    Exit For
+                End If
+            Next
         ElseIf whatami = 5 Then
             BGText.Text = Picked
             BackPreview.Image = New Bitmap(Picked)

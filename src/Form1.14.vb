@@ -19,7 +19,6 @@ Partial Public Class Form1
         Load_Favs()
         Paint_TopBar()
     End Sub
-    Private InputPanel1 As New Microsoft.WindowsCE.Forms.InputPanel
 
     ''' <summary>A tap on a favourite puts it in the preview.</summary>
     Private Sub Favorite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Favorite1.Click, Favorite2.Click, Favorite3.Click, Favorite4.Click
@@ -42,8 +41,13 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ContextMenu2_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu2.Popup
         Dim Faves() As PictureBox = {Favorite1, Favorite2, Favorite3, Favorite4}
-        Dim Place As Integer = Array.FindIndex(Faves, Function(f) f.Bounds.Contains(PointToClient(MousePosition)))
-        If Place < 0 Then Place = Math.Max(0, Array.FindIndex(Faves, Function(f) f.Tag = FavoritePreview.Tag))
+        Dim Place As Integer = 0
+        For i As Integer = 3 To 0 Step -1
+            If Faves(i).Tag = FavoritePreview.Tag Then Place = i
+        Next
+        For i As Integer = 0 To 3
+            If Faves(i).Bounds.Contains(PointToClient(MousePosition)) Then Place = i
+        Next
         WhichFav = FavInt + Place
         URLBox.Text = Faves(Place).Tag
         PictureBox7.Image = Faves(Place).Image

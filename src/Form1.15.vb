@@ -39,14 +39,21 @@ Partial Public Class Form1
 
     ''' <summary>The contact's phone numbers that are set: mobile, home, work.</summary>
     Private Function Contact_Numbers(ByVal Person As Contact) As String()
-        Return New String() {Person.MobileTelephoneNumber, Person.HomeTelephoneNumber, Person.BusinessTelephoneNumber}.Where(Function(n) n <> "").ToArray
+        Dim Numbers As New ArrayList
+        For Each Number As String In New String() {Person.MobileTelephoneNumber, Person.HomeTelephoneNumber, Person.BusinessTelephoneNumber}
+            If Number <> "" Then Numbers.Add(Number)
+        Next
+        Return Numbers.ToArray(GetType(String))
     End Function
 
     ''' <summary>The Outlook contact of entry WhichContact: the one with the entry's number.</summary>
     Private Function Outlook_Contact() As Contact
         Load_Outlook()
         Dim Number As String = xmldoc.DocumentElement.Item("Contacts").Item("Contact" & WhichContact.ToString).GetAttribute("number")
-        Return contactlist.FirstOrDefault(Function(c) Contact_Numbers(c).Contains(Number))
+        For Each Person As Contact In contactlist
+            If Array.IndexOf(Contact_Numbers(Person), Number) >= 0 Then Return Person
+        Next
+        Return Nothing
     End Function
 
     Private Sub ContactPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContactPreview.Click

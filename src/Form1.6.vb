@@ -55,7 +55,6 @@ Partial Public Class Form1
         ' also set the size of the background slice, the icon area and the caption area.
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         ' Each tile reads the element named "Program" plus an offset from ProgNumber, here
         ' ProgNumber plus 1. If that element or the Programs element is absent, the indexer
         ' returns Nothing and this line throws a NullReferenceException.
@@ -97,8 +96,6 @@ Partial Public Class Form1
         Program2.Tag = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 1).ToString).GetAttribute("path")
         Program2.Name = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 1).ToString).GetAttribute("param")
         App = Nothing
-        ' The device context must be released before the Graphics is disposed. hdc is a shared
-        ' field, and each tile overwrites it with its own context.
         gr.Dispose()
         bmp = Nothing
     End Sub
@@ -112,7 +109,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -148,7 +144,6 @@ Partial Public Class Form1
         ImgFact = New OpenNETCF.Drawing.Imaging.ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
@@ -182,7 +177,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -216,7 +210,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -251,7 +244,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -285,7 +277,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -319,7 +310,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
         Dim h As OpenNETCF.Drawing.Imaging.IImage
@@ -355,7 +345,6 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        'get device context from the Bitmap's Graphics object
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 

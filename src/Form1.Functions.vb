@@ -81,7 +81,6 @@ Partial Public Class Form1
         Program11.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("param"), String)
         MainImage = Nothing
 
-        ' The device context is released before g is disposed, and only after every drawing call.
         g.Dispose()
     End Sub
 

@@ -559,5 +559,6 @@ Partial Public Class Form1
     Private hdect As IntPtr
 
     Private s2font As Microsoft.WindowsCE.Forms.LogFont
+    Private InputPanel1 As New Microsoft.WindowsCE.Forms.InputPanel
 
 End Class
