@@ -5,13 +5,13 @@ Namespace Microsoft.WindowsMobile.Status
     Public Class SystemState
         Private Shared fixedTime As Date?
 
-        ''' <summary>The phone's clock: this machine's local time unless a time was set.</summary>
+        ''' <summary>The phone's clock: this machine's local time unless a time was set (Nothing gives it back).</summary>
         Public Shared Property Time As Date
             Get
                 Return If(fixedTime, Date.Now)
             End Get
             Set(ByVal value As Date)
-                fixedTime = value
+                fixedTime = If(value = Nothing, New Date?, value)
             End Set
         End Property
 

@@ -34,7 +34,7 @@ Public Class BackgroundTests
                 Assert.Equal("15", GetField(form, "hour"))
             End Using
         Finally
-            SystemState.Time = Date.Now
+            SystemState.Time = Nothing
         End Try
     End Sub
 

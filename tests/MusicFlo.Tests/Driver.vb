@@ -68,14 +68,6 @@ Public Module Driver
         Return GetType(MusicFlo.Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
     End Function
 
-    Public Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
-        GetType(MusicFlo.Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, value)
-    End Sub
-
-    Public Function CallPrivate(ByVal form As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return GetType(MusicFlo.Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
-    End Function
-
     ''' <summary>Puts the pointer on the control (at its centre unless told) and raises Click.</summary>
     Public Sub Tap(ByVal target As Control, Optional ByVal at As Point? = Nothing, Optional ByVal button As MouseButtons = MouseButtons.Left)
         Dim where As Point = If(at, New Point(target.Width \ 2, target.Height \ 2))

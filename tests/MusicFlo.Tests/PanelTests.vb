@@ -118,18 +118,27 @@ Public Class PanelTests
 
     <Fact>
     Public Sub MusicDrawerGoesUpAndDown()
+        Dim before As Object = Registry.GetValue("HKEY_CURRENT_USER\Software\TALLENEX\S2P\", "CurrentTitle", Nothing)
         Registry.SetValue("HKEY_CURRENT_USER\Software\TALLENEX\S2P\", "CurrentTitle", "Test Song")
-        Using form As MusicFlo.Form1 = Start()
-            Assert.Equal(268, form.S2PBox.Top)
-            Tap(form.PictureBox6)
-            Tap(form.S2PBox, New Point(120, 5))
-            Assert.Equal(1, GetField(form, "S2PUp"))
-            Assert.Equal(57, form.S2PBox.Top)
-            Assert.True(form.Controls.GetChildIndex(form.S2PBox) < form.Controls.GetChildIndex(form.EventBox))
-            Assert.Equal("Test Song", GetField(form, "CurrentTitle"))
-            Tap(form.S2PBox, New Point(120, 5))
-            Assert.Equal(0, GetField(form, "S2PUp"))
-            Assert.Equal(268, form.S2PBox.Top)
-        End Using
+        Try
+            Using form As MusicFlo.Form1 = Start()
+                Assert.Equal(268, form.S2PBox.Top)
+                Tap(form.PictureBox6)
+                Tap(form.S2PBox, New Point(120, 5))
+                Assert.Equal(1, GetField(form, "S2PUp"))
+                Assert.Equal(57, form.S2PBox.Top)
+                Assert.True(form.Controls.GetChildIndex(form.S2PBox) < form.Controls.GetChildIndex(form.EventBox))
+                Assert.Equal("Test Song", GetField(form, "CurrentTitle"))
+                Tap(form.S2PBox, New Point(120, 5))
+                Assert.Equal(0, GetField(form, "S2PUp"))
+                Assert.Equal(268, form.S2PBox.Top)
+            End Using
+        Finally
+            If before Is Nothing Then
+                Registry.CurrentUser.OpenSubKey("Software\TALLENEX\S2P", True).DeleteValue("CurrentTitle")
+            Else
+                Registry.SetValue("HKEY_CURRENT_USER\Software\TALLENEX\S2P\", "CurrentTitle", before)
+            End If
+        End Try
     End Sub
 End Class

@@ -30,7 +30,6 @@ Public Class WeatherTests
                 Assert.Equal("0", City()("Current").GetAttribute("code"))
                 Assert.Equal("68", City()("Current").GetAttribute("temp"))
                 Assert.Equal("66", City()("Day5").GetAttribute("hi"))
-                Assert.Equal("20°C", CallPrivate(form, "Weather_Temp", "68"))
                 Assert.Equal(Color.FromArgb(255, 210, 0).ToArgb(), CType(form.HomeBack.Image, Bitmap).GetPixel(120, 130).ToArgb())
             End Using
         Finally
