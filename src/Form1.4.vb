@@ -428,7 +428,7 @@ Partial Public Class Form1
     Private Sub CreateIcon(ByVal thisIcon As Icon)
 
         Dim IF2 As OpenNETCF.Drawing.Imaging.ImagingFactory = New OpenNETCF.Drawing.Imaging.ImagingFactoryClass
-        Dim bmptemp As New Bitmap(ProgHeight, ProgWidth)
+        Dim bmptemp As New Bitmap(ProgWidth, ProgHeight)
         Dim G3 As Graphics = Graphics.FromImage(bmptemp)
         Try
 
@@ -442,11 +442,11 @@ Partial Public Class Form1
             ' This centres the icon: with ProgWidth 48 and a 32-pixel icon, the offset is (48 -
             ' 32) / 2 = 8.
             G3.DrawIcon(thisIcon, (ProgWidth - thisIcon.Width) / 2, (ProgHeight - thisIcon.Height) / 2)
-            ProgPic.Image = bmptemp
             'save to file with num.png in file
 
             bmptemp.Save(MyDirectory + "/Icons/" + ProgSaveNumber.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
             previewpath = MyDirectory + "/Icons/" + ProgSaveNumber.ToString + ".png"
+            ProgPic.Image = bmptemp
             G3.Dispose()
             ' This is reached only after the PNG was saved, so the flag is set only when the file
             ' exists. It changes the in-memory document only.
@@ -454,8 +454,8 @@ Partial Public Class Form1
 
         Catch ex As Exception
         End Try
-        ' All errors above are swallowed. If the save fails, ProgPic already shows the new image
-        ' but previewpath and "syscreated" keep their old values.
+        ' All errors above are swallowed. If the save fails, ProgPic, previewpath and "syscreated"
+        ' keep their old values.
         G3.Dispose()
         bmptemp = Nothing
     End Sub
