@@ -48,7 +48,7 @@ Partial Public Class Form1
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
         ' The icon box starts at (14, 6), with 46 and 38 as its other values. All five methods
         ' share this box, so change them together.
-        MainHome.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        MainHome.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
 
@@ -88,7 +88,7 @@ Partial Public Class Form1
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
         Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
-        Favorites.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        Favorites.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
         'Draw Results
@@ -122,7 +122,7 @@ Partial Public Class Form1
 
         Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
-        Peeps.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        Peeps.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
         'Draw Results
@@ -156,7 +156,7 @@ Partial Public Class Form1
 
         Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
-        Weath.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        Weath.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
         'Draw Results
@@ -192,7 +192,7 @@ Partial Public Class Form1
 
         Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
-        Inter.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, CSIDL_PROGRAM_FILES), Nothing)
+        Inter.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
         'Draw Results

@@ -375,7 +375,7 @@ Partial Public Class Form1
         '
         Me.OCancelButton.Location = New System.Drawing.Point(143, 232)
         Me.OCancelButton.Name = "OCancelButton"
-        Me.OCancelButton.Size = New System.Drawing.Size(67, CSIDL_PROGRAM_FILES)
+        Me.OCancelButton.Size = New System.Drawing.Size(67, 38)
         Me.OCancelButton.TabIndex = 16
         Me.OCancelButton.Text = "Cancel"
         Me.OCancelButton.Visible = False
@@ -384,7 +384,7 @@ Partial Public Class Form1
         '
         Me.OCallButton.Location = New System.Drawing.Point(35, 232)
         Me.OCallButton.Name = "OCallButton"
-        Me.OCallButton.Size = New System.Drawing.Size(69, CSIDL_PROGRAM_FILES)
+        Me.OCallButton.Size = New System.Drawing.Size(69, 38)
         Me.OCallButton.TabIndex = 15
         Me.OCallButton.Text = "Call"
         Me.OCallButton.Visible = False
@@ -403,7 +403,7 @@ Partial Public Class Form1
         Me.PictureBox1.BackColor = System.Drawing.Color.Silver
         Me.PictureBox1.Location = New System.Drawing.Point(0, 282)
         Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(240, CSIDL_PROGRAM_FILES)
+        Me.PictureBox1.Size = New System.Drawing.Size(240, 38)
         '
         'PictureBox6
         '
@@ -563,7 +563,7 @@ Partial Public Class Form1
         Me.ContSetPanel.Controls.Add(Me.Label4)
         Me.ContSetPanel.Location = New System.Drawing.Point(6, 176)
         Me.ContSetPanel.Name = "ContSetPanel"
-        Me.ContSetPanel.Size = New System.Drawing.Size(23, CSIDL_FONTS)
+        Me.ContSetPanel.Size = New System.Drawing.Size(23, 20)
         '
         'VScrollBar1
         '
@@ -648,7 +648,7 @@ Partial Public Class Form1
         Me.ContactCancel.Location = New System.Drawing.Point(120, 239)
         Me.ContactCancel.Name = "ContactCancel"
         Me.ContactCancel.Size = New System.Drawing.Size(114, 40)
-        Me.ContactCancel.TabIndex = CSIDL_FONTS
+        Me.ContactCancel.TabIndex = 20
         Me.ContactCancel.Text = "Cancel"
         '
         'ContactSetButton
@@ -711,9 +711,9 @@ Partial Public Class Form1
         '
         'Button2
         '
-        Me.Button2.Location = New System.Drawing.Point(159, CSIDL_PROGRAM_FILES)
+        Me.Button2.Location = New System.Drawing.Point(159, 38)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(66, CSIDL_FONTS)
+        Me.Button2.Size = New System.Drawing.Size(66, 20)
         Me.Button2.TabIndex = 24
         Me.Button2.Text = "Favorite..."
         '
@@ -737,7 +737,7 @@ Partial Public Class Form1
         '
         'URLBox
         '
-        Me.URLBox.Location = New System.Drawing.Point(15, CSIDL_PROGRAM_FILES)
+        Me.URLBox.Location = New System.Drawing.Point(15, 38)
         Me.URLBox.Name = "URLBox"
         Me.URLBox.Size = New System.Drawing.Size(138, 21)
         Me.URLBox.TabIndex = 21
@@ -747,7 +747,7 @@ Partial Public Class Form1
         Me.Button1.Location = New System.Drawing.Point(17, 67)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(82, 50)
-        Me.Button1.TabIndex = CSIDL_FONTS
+        Me.Button1.TabIndex = 20
         Me.Button1.Text = "Get Preview"
         '
         'PictureBox7
@@ -904,7 +904,7 @@ Partial Public Class Form1
         '
         Me.Clocksetlabel.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.Clocksetlabel.ForeColor = System.Drawing.Color.White
-        Me.Clocksetlabel.Location = New System.Drawing.Point(13, CSIDL_WINDOWS)
+        Me.Clocksetlabel.Location = New System.Drawing.Point(13, 36)
         Me.Clocksetlabel.Name = "Clocksetlabel"
         Me.Clocksetlabel.Size = New System.Drawing.Size(80, 13)
         Me.Clocksetlabel.Text = "Clock"
@@ -1004,7 +1004,7 @@ Partial Public Class Form1
         Me.Label10.ForeColor = System.Drawing.Color.White
         Me.Label10.Location = New System.Drawing.Point(47, 177)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(153, CSIDL_FONTS)
+        Me.Label10.Size = New System.Drawing.Size(153, 20)
         Me.Label10.Text = "Tap Picture To Change"
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -1019,7 +1019,7 @@ Partial Public Class Form1
         '
         'BackClearButton
         '
-        Me.BackClearButton.Location = New System.Drawing.Point(218, W_Mostly)
+        Me.BackClearButton.Location = New System.Drawing.Point(218, 10)
         Me.BackClearButton.Name = "BackClearButton"
         Me.BackClearButton.Size = New System.Drawing.Size(68, 25)
         Me.BackClearButton.TabIndex = 11
@@ -1040,7 +1040,7 @@ Partial Public Class Form1
         Me.BackLabel.ForeColor = System.Drawing.Color.White
         Me.BackLabel.Location = New System.Drawing.Point(8, 7)
         Me.BackLabel.Name = "BackLabel"
-        Me.BackLabel.Size = New System.Drawing.Size(135, CSIDL_FONTS)
+        Me.BackLabel.Size = New System.Drawing.Size(135, 20)
         '
         'BGButton
         '
@@ -1053,7 +1053,7 @@ Partial Public Class Form1
         '
         'BGText
         '
-        Me.BGText.Location = New System.Drawing.Point(131, W_Mostly)
+        Me.BGText.Location = New System.Drawing.Point(131, 10)
         Me.BGText.Name = "BGText"
         Me.BGText.Size = New System.Drawing.Size(100, 21)
         Me.BGText.TabIndex = 0
@@ -1125,7 +1125,7 @@ Partial Public Class Form1
         Me.EnglishRadio.ForeColor = System.Drawing.Color.White
         Me.EnglishRadio.Location = New System.Drawing.Point(125, 176)
         Me.EnglishRadio.Name = "EnglishRadio"
-        Me.EnglishRadio.Size = New System.Drawing.Size(100, CSIDL_FONTS)
+        Me.EnglishRadio.Size = New System.Drawing.Size(100, 20)
         Me.EnglishRadio.TabIndex = 18
         Me.EnglishRadio.Text = "English (F)"
         '
@@ -1134,7 +1134,7 @@ Partial Public Class Form1
         Me.MetricRadio.ForeColor = System.Drawing.Color.White
         Me.MetricRadio.Location = New System.Drawing.Point(29, 176)
         Me.MetricRadio.Name = "MetricRadio"
-        Me.MetricRadio.Size = New System.Drawing.Size(100, CSIDL_FONTS)
+        Me.MetricRadio.Size = New System.Drawing.Size(100, 20)
         Me.MetricRadio.TabIndex = 17
         Me.MetricRadio.Text = "Metric (C)"
         '
@@ -1142,7 +1142,7 @@ Partial Public Class Form1
         '
         Me.Button6.Location = New System.Drawing.Point(123, 204)
         Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(97, CSIDL_PROGRAM_FILES)
+        Me.Button6.Size = New System.Drawing.Size(97, 38)
         Me.Button6.TabIndex = 16
         Me.Button6.Text = "Cancel"
         '
@@ -1150,14 +1150,14 @@ Partial Public Class Form1
         '
         Me.Button5.Location = New System.Drawing.Point(19, 204)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(97, CSIDL_PROGRAM_FILES)
+        Me.Button5.Size = New System.Drawing.Size(97, 38)
         Me.Button5.TabIndex = 11
         Me.Button5.Text = "Save"
         '
         'CityLabel
         '
         Me.CityLabel.ForeColor = System.Drawing.Color.White
-        Me.CityLabel.Location = New System.Drawing.Point(CSIDL_PROGRAM_FILES, 110)
+        Me.CityLabel.Location = New System.Drawing.Point(38, 110)
         Me.CityLabel.Name = "CityLabel"
         Me.CityLabel.Size = New System.Drawing.Size(61, 23)
         Me.CityLabel.Text = "City"
@@ -1165,7 +1165,7 @@ Partial Public Class Form1
         'StateLabel
         '
         Me.StateLabel.ForeColor = System.Drawing.Color.White
-        Me.StateLabel.Location = New System.Drawing.Point(CSIDL_PROGRAM_FILES, 83)
+        Me.StateLabel.Location = New System.Drawing.Point(38, 83)
         Me.StateLabel.Name = "StateLabel"
         Me.StateLabel.Size = New System.Drawing.Size(61, 23)
         Me.StateLabel.Text = "State"
@@ -1173,7 +1173,7 @@ Partial Public Class Form1
         'CountryLabel
         '
         Me.CountryLabel.ForeColor = System.Drawing.Color.White
-        Me.CountryLabel.Location = New System.Drawing.Point(CSIDL_PROGRAM_FILES, 55)
+        Me.CountryLabel.Location = New System.Drawing.Point(38, 55)
         Me.CountryLabel.Name = "CountryLabel"
         Me.CountryLabel.Size = New System.Drawing.Size(61, 23)
         Me.CountryLabel.Text = "Country"
@@ -1181,7 +1181,7 @@ Partial Public Class Form1
         'ContLabel
         '
         Me.ContLabel.ForeColor = System.Drawing.Color.White
-        Me.ContLabel.Location = New System.Drawing.Point(CSIDL_PROGRAM_FILES, 28)
+        Me.ContLabel.Location = New System.Drawing.Point(38, 28)
         Me.ContLabel.Name = "ContLabel"
         Me.ContLabel.Size = New System.Drawing.Size(61, 23)
         Me.ContLabel.Text = "Continent"
@@ -1258,7 +1258,7 @@ Partial Public Class Form1
         'Favorite4
         '
         Me.Favorite4.ContextMenu = Me.ContextMenu2
-        Me.Favorite4.Location = New System.Drawing.Point(CSIDL_PROGRAM_FILES, 230)
+        Me.Favorite4.Location = New System.Drawing.Point(38, 230)
         Me.Favorite4.Name = "Favorite4"
         Me.Favorite4.Size = New System.Drawing.Size(35, 35)
         Me.Favorite4.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
