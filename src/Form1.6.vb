@@ -19,7 +19,7 @@ Partial Public Class Form1
     Sub Program1_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -53,7 +53,7 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         ' ProgWidth and ProgHeight must both be positive because Bitmap rejects a zero size. They
         ' also set the size of the background slice, the icon area and the caption area.
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         ' Each tile reads the element named "Program" plus an offset from ProgNumber, here
         ' ProgNumber plus 1. If that element or the Programs element is absent, the indexer
@@ -107,7 +107,7 @@ Partial Public Class Form1
     Sub Program3_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 2).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -142,7 +142,7 @@ Partial Public Class Form1
         Dim h As OpenNETCF.Drawing.Imaging.IImage
 
         ImgFact = New OpenNETCF.Drawing.Imaging.ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 3).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -175,7 +175,7 @@ Partial Public Class Form1
     Sub Program5_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 4).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -208,7 +208,7 @@ Partial Public Class Form1
     Sub Program6_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 5).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -242,7 +242,7 @@ Partial Public Class Form1
     Sub Program7_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 6).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -275,7 +275,7 @@ Partial Public Class Form1
     Sub Program8_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 7).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -308,7 +308,7 @@ Partial Public Class Form1
     Sub Program9_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber + 8).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -343,7 +343,7 @@ Partial Public Class Form1
     Sub Program10_Create()
         Dim ImgFact As ImagingFactory
         ImgFact = New ImagingFactoryClass()
-        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, Imaging.PixelFormat.Format32bppRgb)
+        Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
         AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
