@@ -31,7 +31,7 @@ Partial Public Class Form1
         ' The element name is built from the page offset. For example, ProgNumber = 8 reads
         ' "Program9". If there is no such element, Item returns Nothing and the GetAttribute call
         ' throws.
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("img")
         ' The placeholder token in the configured path is swapped for MyDirectory. This lets
         ' entries point at files beside the program.
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
@@ -75,10 +75,10 @@ Partial Public Class Form1
         Program11.Image = MainImage
 
         ' Tag carries the program path for launching later.
-        Program11.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("path"), String)
+        Program11.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("path")
         ' Name is reused to carry the launch parameter. Anything that looks these boxes up by name
         ' sees this value instead.
-        Program11.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("param"), String)
+        Program11.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 1).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -96,7 +96,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog3xy.X, Me.Prog3xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -117,8 +117,8 @@ Partial Public Class Form1
 
         Program12.Image = MainImage
 
-        Program12.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("path"), String)
-        Program12.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("param"), String)
+        Program12.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("path")
+        Program12.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 2).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -136,7 +136,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog4xy.X, Me.Prog4xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -157,8 +157,8 @@ Partial Public Class Form1
 
         Program13.Image = MainImage
 
-        Program13.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("path"), String)
-        Program13.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("param"), String)
+        Program13.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("path")
+        Program13.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 3).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -176,7 +176,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog5xy.X, Me.Prog5xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -197,8 +197,8 @@ Partial Public Class Form1
 
         Program14.Image = MainImage
 
-        Program14.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("path"), String)
-        Program14.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("param"), String)
+        Program14.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("path")
+        Program14.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 4).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -216,7 +216,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog6xy.X, Me.Prog6xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -237,8 +237,8 @@ Partial Public Class Form1
 
         Program15.Image = MainImage
 
-        Program15.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("path"), String)
-        Program15.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("param"), String)
+        Program15.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("path")
+        Program15.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 5).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -256,7 +256,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog7xy.X, Me.Prog7xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -277,8 +277,8 @@ Partial Public Class Form1
 
         Program16.Image = MainImage
 
-        Program16.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("path"), String)
-        Program16.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("param"), String)
+        Program16.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("path")
+        Program16.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 6).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -297,7 +297,7 @@ Partial Public Class Form1
         g = Graphics.FromImage(MainImage)
 
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog8xy.X, Me.Prog8xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -318,8 +318,8 @@ Partial Public Class Form1
 
         Program17.Image = MainImage
 
-        Program17.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("path"), String)
-        Program17.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("param"), String)
+        Program17.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("path")
+        Program17.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 7).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
@@ -337,7 +337,7 @@ Partial Public Class Form1
 
         g = Graphics.FromImage(MainImage)
 
-        AppRef = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("img"), String)
+        AppRef = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         g.DrawImage(Me.HomeBack.Image, New Rectangle(0, 0, Me.ProgWidth, Me.ProgHeight), New Rectangle(Me.Prog9xy.X, Me.Prog9xy.Y, Me.ProgWidth, Me.ProgHeight), GraphicsUnit.Pixel)
@@ -358,8 +358,8 @@ Partial Public Class Form1
 
         Program18.Image = MainImage
 
-        Program18.Tag = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("path"), String)
-        Program18.Name = CType(xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("param"), String)
+        Program18.Tag = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("path")
+        Program18.Name = xmldoc.DocumentElement("Programs").Item("Program" + (Me.ProgNumber + 8).ToString).GetAttribute("param")
         MainImage = Nothing
 
         g.Dispose()
