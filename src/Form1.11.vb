@@ -61,7 +61,7 @@ Partial Public Class Form1
         Dim Factory As ImagingFactory = New ImagingFactoryClass
         Factory.CreateImageFromFile(MyDirectory + "\Icons\MTab.png", MTab)
         Factory.CreateImageFromFile(MyDirectory + "\Icons\Home.png", MainHome)
-        Factory.CreateImageFromFile(MyDirectory + "\Icons\Programs.png", Favorites)
+        Factory.CreateImageFromFile(MyDirectory + "\Icons\Programs.png", Progs)
         Factory.CreateImageFromFile(MyDirectory + "\Icons\Contacts.png", Peeps)
         Factory.CreateImageFromFile(MyDirectory + "\Icons\Weather.png", Weath)
         Factory.CreateImageFromFile(MyDirectory + "\Icons\Web.png", Inter)

@@ -10,13 +10,12 @@ Partial Public Class Form1
 
  
     Private Function getPath(ByVal folderCSIDL As Integer) As String
-        Dim soutliksolderpath As New System.Text.StringBuilder(255)
-        ' A zero handle means the call has no owner window.
-        Dim praam As New IntPtr(0)
-        ' The result of the call is not checked, so on failure the caller gets whatever the
-        ' builder holds. The last argument 0 asks for the path without creating the folder.
-        SHGetSpecialFolderPath(praam, soutliksolderpath, folderCSIDL, 0)
-        Return soutliksolderpath.ToString()
+        Dim folderpath As New System.Text.StringBuilder(255)
+        ' A zero handle means the call has no owner window. The result of the call is not
+        ' checked, so on failure the caller gets whatever the builder holds. The last argument 0
+        ' asks for the path without creating the folder.
+        SHGetSpecialFolderPath(IntPtr.Zero, folderpath, folderCSIDL, 0)
+        Return folderpath.ToString()
     End Function
 
 

@@ -28,27 +28,21 @@ Partial Public Class Form1
             Dim bb As New Bitmap(240, 33)
             Dim GG3 As Graphics = Graphics.FromImage(bb)
 
-            Dim dtype As Integer
-            Dim datestring As StringFormat = New StringFormat
-            dtype = xmlconfig.DocumentElement.Item("Date").GetAttribute("type")
-            ' Far alignment with x = 240 pins the date's right edge to the right edge of the bar.
-            datestring.Alignment = StringAlignment.Far
-            datestring.LineAlignment = StringAlignment.Near
             ' The source rectangle is one pixel wide, so only the first column of TopBarBack.png
             ' is stretched across all 240 pixels.
             GG3.DrawImage(New Bitmap(MyDirectory + "/Icons/TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
 
-            Dim the As OpenNETCF.Drawing.Imaging.IImage
-            IF2.CreateImageFromFile(MyDirectory + "\Icons\soundon.png", the)
+            Dim RingerIcon As OpenNETCF.Drawing.Imaging.IImage
+            IF2.CreateImageFromFile(MyDirectory + "\Icons\soundon.png", RingerIcon)
             ' RECT takes left, top, right, bottom, so each ringer icon occupies a 30x30 cell. The
             ' three cells start at x 36, 105 and 173.
             Dim GG3Thdc As IntPtr = GG3.GetHdc()
-            the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(36, 2, 66, 32), Nothing)
+            RingerIcon.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(36, 2, 66, 32), Nothing)
 
-            IF2.CreateImageFromFile(MyDirectory + "\Icons\vibrate.png", the)
-            the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(105, 2, 135, 32), Nothing)
-            IF2.CreateImageFromFile(MyDirectory + "\Icons\soundoff.png", the)
-            the.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(173, 2, 203, 32), Nothing)
+            IF2.CreateImageFromFile(MyDirectory + "\Icons\vibrate.png", RingerIcon)
+            RingerIcon.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(105, 2, 135, 32), Nothing)
+            IF2.CreateImageFromFile(MyDirectory + "\Icons\soundoff.png", RingerIcon)
+            RingerIcon.Draw(GG3Thdc, New OpenNETCF.Drawing.Imaging.RECT(173, 2, 203, 32), Nothing)
             GG3.ReleaseHdc(GG3Thdc)
 
             TopBar.Image = bb
@@ -62,6 +56,7 @@ Partial Public Class Form1
             Dim dtype As Integer
             Dim datestring As StringFormat = New StringFormat
             dtype = xmlconfig.DocumentElement.Item("Date").GetAttribute("type")
+            ' Far alignment with x = 240 pins the date's right edge to the right edge of the bar.
             datestring.Alignment = StringAlignment.Far
             datestring.LineAlignment = StringAlignment.Near
             GG3.DrawImage(New Bitmap(MyDirectory + "/Icons/TopBarBack.png"), New Rectangle(0, 0, 240, 33), New Rectangle(0, 0, 1, 33), GraphicsUnit.Pixel)
@@ -180,17 +175,16 @@ Partial Public Class Form1
         If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
         If whichpanel = 1 Then
             If front = 0 Then
-                Dim databarone As Point = New Point(xmlconfig.DocumentElement.Item("Databar").GetAttribute("x"), xmlconfig.DocumentElement.Item("Databar").GetAttribute("y"))
                 Dim HourBox As Rectangle = New Rectangle(HourBoxXY.X, HourBoxXY.Y, HourBoxSize.Width, HourBoxSize.Height)
                 Dim MinuteBox As Rectangle = New Rectangle(MinuteBoxXY.X, MinuteBoxXY.Y, MinuteBoxSize.Width, MinuteBoxSize.Height)
-                Dim textbox As Rectangle = New Rectangle(12, 200, 216, 30)
+                Dim calendarbox As Rectangle = New Rectangle(12, 200, 216, 30)
                 Dim callbox As Rectangle = New Rectangle(12, 172, 216, 30)
-                Dim calcall As Rectangle = New Rectangle(12, 238, 72, 30)
-                Dim calcsms As Rectangle = New Rectangle(85, 238, 72, 30)
+                Dim emailbox As Rectangle = New Rectangle(12, 238, 72, 30)
+                Dim smsbox As Rectangle = New Rectangle(85, 238, 72, 30)
                 Dim vmail As Rectangle = New Rectangle(157, 238, 72, 30)
                 ' This opens the configured calendar program. If starting it throws, calendar.exe
                 ' in the Windows folder is started instead.
-                If textbox.Contains(MousePosition.X, MousePosition.Y) Then
+                If calendarbox.Contains(MousePosition.X, MousePosition.Y) Then
                     Try
                         System.Diagnostics.Process.Start(xmldoc.DocumentElement.Item("Calendar").GetAttribute("ref"), "")
                     Catch ex As Exception
@@ -213,14 +207,14 @@ Partial Public Class Form1
                     End Try
 
                     '*******************Single Email account*************
-                ElseIf calcall.Contains(MousePosition.X, MousePosition.Y) Then
+                ElseIf emailbox.Contains(MousePosition.X, MousePosition.Y) Then
                     Try
                         System.Diagnostics.Process.Start(getPath(CSIDL_WINDOWS) + "\tmail.exe", "-service " + Chr(34) + EmailAccount + Chr(34))
                     Catch ex As Exception
                     End Try
 
                     '******************* single sms **************
-                ElseIf calcsms.Contains(MousePosition.X, MousePosition.Y) Then
+                ElseIf smsbox.Contains(MousePosition.X, MousePosition.Y) Then
                     Try
                         System.Diagnostics.Process.Start(getPath(CSIDL_WINDOWS) + "\tmail.exe", "-service " + Chr(34) + "SMS" + Chr(34))
                     Catch ex As Exception
@@ -434,10 +428,10 @@ Partial Public Class Form1
 
             ' Any area the button PNG leaves transparent stays magenta in the saved file.
             G3.Clear(Color.Magenta)
-            Dim the As OpenNETCF.Drawing.Imaging.IImage
-            IF2.CreateImageFromFile(MyDirectory + "\Icons\buttonblanksys.png", the)
+            Dim ButtonImage As OpenNETCF.Drawing.Imaging.IImage
+            IF2.CreateImageFromFile(MyDirectory + "\Icons\buttonblanksys.png", ButtonImage)
             Dim G3Thdc As IntPtr = G3.GetHdc()
-            the.Draw(G3Thdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
+            ButtonImage.Draw(G3Thdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, ProgWidth, ProgHeight), Nothing)
             G3.ReleaseHdc(G3Thdc)
             ' This centres the icon: with ProgWidth 48 and a 32-pixel icon, the offset is (48 -
             ' 32) / 2 = 8.

@@ -68,7 +68,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Same layers as Create_Slider_Home, with the Favorites icon.
+    ''' Same layers as Create_Slider_Home, with the Progs icon.
     ''' </summary>
     Private Sub Create_Slider_Progs()
         'This combines 2 images and draws them to the picturebox
@@ -88,7 +88,7 @@ Partial Public Class Form1
         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, 60, 45), New Rectangle(PictureBox6.Left, -7, 60, 45), GraphicsUnit.Pixel)
         Dim hdc As IntPtr = g.GetHdc
         MTab.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(0, 0, 60, 45), Nothing)
-        Favorites.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
+        Progs.Draw(hdc, New OpenNETCF.Drawing.Imaging.RECT(14, 6, 46, 38), Nothing)
         g.ReleaseHdc(hdc)
 
         'Draw Results

@@ -195,7 +195,7 @@ Partial Public Class Form1
     ''' </summary>
     Private MTab As IImage
     Private MainHome As IImage
-    Private Favorites As IImage
+    Private Progs As IImage
     Private Peeps As IImage
     Private Weath As IImage
     Private Inter As IImage
