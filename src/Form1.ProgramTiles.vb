@@ -345,7 +345,7 @@ Partial Public Class Form1
         ImgFact = New ImagingFactoryClass()
         Dim bmp As Bitmap = New Bitmap(ProgWidth, ProgHeight, PixelFormat.Format32bppRgb)
         Dim gr As Graphics = Graphics.FromImage(bmp)
-        AppRef = xmldoc.DocumentElement("Programs")("Program" & (ProgNumber).ToString).GetAttribute("img")
+        AppRef = xmldoc.DocumentElement("Programs")("Program" & ProgNumber.ToString).GetAttribute("img")
         AppRef = AppRef.Replace("#@MusicFlo#", MyDirectory)
 
         ' The background for this tile comes from Prog1xy, not a tenth offset.
